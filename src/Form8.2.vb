@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class Form8
     Inherits System.Windows.Forms.Form
-    Dim obj As Rs232c          '通信用オブジェクト
+    Dim obj As New Rs232c      '通信用オブジェクト
     Public Opener As System.Windows.Forms.Form
 
     ''' <summary>
