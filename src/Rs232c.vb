@@ -30,7 +30,7 @@ Public Class Rs232c
 
     ''' <summary>Sets text to what has arrived since the last Read, "" when nothing has; it does not wait.</summary>
     Public Sub Read(ByRef text As String)
-        text = If(port IsNot Nothing, port.ReadExisting(), "")
+        text = If(port IsNot Nothing AndAlso port.BytesToRead > 0, port.ReadExisting(), "")
     End Sub
 
     Public Sub Close()

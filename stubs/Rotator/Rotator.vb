@@ -44,6 +44,8 @@ Module Rotator
             Dim b = input.ReadByte()
             If b < 0 Then Return
             If b = 13 Then
+                ' Each command is logged on stderr, so that a run can be followed.
+                Console.Error.WriteLine(line.ToString())
                 SyncLock gate
                     Handle(line.ToString().Trim())
                 End SyncLock
