@@ -43,6 +43,7 @@ Public Class Dial
 End Class
 
 Public Class DialWindowTests
+    Inherits UiTest
     Private Shared Function Channel(n As Integer) As String
         Return "_" & n
     End Function

@@ -112,6 +112,17 @@ Public Module Ui
     End Sub
 End Module
 
+''' <summary>Closes the windows that a test leaves open, after each test.</summary>
+Public MustInherit Class UiTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
+
 ''' <summary>Closes each message box as it opens, and counts them.</summary>
 Public Class MessageBoxes
     Implements IDisposable

@@ -88,9 +88,9 @@ Module Rotator
         End If
     End Sub
 
-    ' Seven characters, then "AZ" and the A and B readings; with an elevation, C and D follow.
+    ' Seven characters, then 19: "AZ", the A and B readings and, with an elevation, C and D.
     Private Function Reading() As String
-        Return "O2DATA AZ " & Deg(az) & " " & Deg(az) & If(el >= 0, "  " & Deg(el) & " " & Deg(el), "") & vbCrLf
+        Return "O2DATA " & ("AZ " & Deg(az) & " " & Deg(az) & If(el >= 0, "  " & Deg(el) & " " & Deg(el), "")).PadRight(19) & vbCrLf
     End Function
 
     Private Function Deg(value As Double) As String
