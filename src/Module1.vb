@@ -4,7 +4,7 @@
 ''' </summary>
 Module Module1
 
-    Public strVERSION As String = "SolteVel Ver 1.34"
+    Public strVERSION As String = "Version 1.34"
 
     'シリアルポート
     Public strCOMno, strCOMno_2, strCOMno_3 As String
