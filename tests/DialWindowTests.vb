@@ -8,11 +8,9 @@ Public Class Dial
     Public ReadOnly Opener As New Form1
     Public ReadOnly Controller As Controller
     Public ReadOnly Window As Form
-    Public ReadOnly Suffix As String
 
     ''' <summary>Opens the window on the INI as it stands; the controller starts at the azimuth.</summary>
     Public Sub New(channel As Integer, azimuth As Integer)
-        Suffix = "_" & channel
         Controller = New Controller(channel, azimuth)
         If channel = 2 Then
             Opener.CH2ToolStripMenuItem.PerformClick()
@@ -44,10 +42,6 @@ End Class
 
 Public Class DialWindowTests
     Inherits UiTest
-    Private Shared Function Channel(n As Integer) As String
-        Return "_" & n
-    End Function
-
     <Theory, InlineData(2), InlineData(3)>
     Public Sub OpeningDrawsTheDialSetsUpTheControllerAndFollowsIt(n As Integer)
         Ini.Reset()
@@ -74,7 +68,7 @@ Public Class DialWindowTests
     <InlineData(3, "2", 400, "400°", 400, True)>
     Public Sub TypeFourShowsTheShiftedAzimuthAndPastThreeSixtyTheMarkerTurnsRed(n As Integer, type As String, azimuth As Integer, shown As String, bar As Integer, red As Boolean)
         Ini.Reset()
-        Ini.SetValue("FUN232RT", "RTYPE" & Channel(n), type)
+        Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), type)
         Using d As New Dial(n, azimuth)
             WaitFor(Function() d.Text("Label3") = shown)
             Assert.Equal(bar, Find(Of TrackBar)(d.Window, "TrackBar2").Value)
@@ -113,14 +107,14 @@ Public Class DialWindowTests
             d.Controller.WaitFor("X2")
             Assert.Equal({Color.LightGray, Color.LightGreen, Color.LightGray, Color.LightGray},
                          {"Button9", "Button10", "Button11", "Button12"}.Select(Function(b) Find(Of Button)(d.Window, b).BackColor))
-            Assert.Equal("2", Ini.Value("FUN232RT", "RSPEED" & Channel(n)))
+            Assert.Equal("2", Ini.Value("FUN232RT", "RSPEED" & Suffix(n)))
         End Using
     End Sub
 
     <Theory, InlineData(2), InlineData(3)>
     Public Sub PresetByEntryCopyStartAndStop(n As Integer)
         Ini.Reset()
-        Ini.SetValue("ROADJUST", "AZR" & Channel(n), "3")
+        Ini.SetValue("ROADJUST", "AZR" & Suffix(n), "3")
         Using d As New Dial(n, 45), boxes As New MessageBoxes
             WaitFor(Function() d.Text("Label3") = "45°")
             Dim entry = Find(Of TextBox)(d.Window, "TextBox1")
@@ -132,9 +126,9 @@ Public Class DialWindowTests
             Assert.Equal("", entry.Text)
             d.Click("Button16")
             Assert.Equal("45", entry.Text)
-            Assert.Equal("45", Ini.Value("PRESET", "AZ" & Channel(n)))
+            Assert.Equal("45", Ini.Value("PRESET", "AZ" & Suffix(n)))
             entry.Text = "100"
-            Assert.Equal("100", Ini.Value("PRESET", "AZ" & Channel(n)))
+            Assert.Equal("100", Ini.Value("PRESET", "AZ" & Suffix(n)))
             d.Controller.Clear()
             d.Click("Button14")
             d.Controller.WaitFor("M103")
@@ -147,7 +141,7 @@ Public Class DialWindowTests
     <Theory, InlineData(2), InlineData(3)>
     Public Sub TheFourFiftyTypesTakeEntriesUpToFourFifty(n As Integer)
         Ini.Reset()
-        Ini.SetValue("FUN232RT", "RTYPE" & Channel(n), "2")
+        Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), "2")
         Using d As New Dial(n, 45), boxes As New MessageBoxes
             Dim entry = Find(Of TextBox)(d.Window, "TextBox1")
             entry.Text = "450"
@@ -170,10 +164,10 @@ Public Class DialWindowTests
     <InlineData(3, "2", 45, 449, "M450")>
     Public Sub StartCorrectsThePresetForTheDirectionAndType(n As Integer, type As String, azimuth As Integer, preset As Integer, sent As String)
         Ini.Reset()
-        Ini.SetValue("FUN232RT", "RTYPE" & Channel(n), type)
-        Ini.SetValue("PRESET", "AZ" & Channel(n), preset)
-        Ini.SetValue("ROADJUST", "AZR" & Channel(n), "3")
-        Ini.SetValue("ROADJUST", "AZL" & Channel(n), "-2")
+        Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), type)
+        Ini.SetValue("PRESET", "AZ" & Suffix(n), preset)
+        Ini.SetValue("ROADJUST", "AZR" & Suffix(n), "3")
+        Ini.SetValue("ROADJUST", "AZL" & Suffix(n), "-2")
         ' Load checks the preset against the range flag before it sets it, as a new start has it.
         bo3645_2 = False : bo3645_3 = False
         Using d As New Dial(n, azimuth)
@@ -187,7 +181,7 @@ Public Class DialWindowTests
     <Theory, InlineData(2), InlineData(3)>
     Public Sub PresetByTheDial(n As Integer)
         Ini.Reset()
-        Ini.SetValue("ROADJUST", "AZR" & Channel(n), "2")
+        Ini.SetValue("ROADJUST", "AZR" & Suffix(n), "2")
         Using d As New Dial(n, 45)
             WaitFor(Function() d.Text("Label3") = "45°")
             Dim centre = d.Window.PointToScreen(New Point(160, 185))
@@ -217,7 +211,7 @@ Public Class DialWindowTests
             d.Controller.Clear()
             Pump(0.5)
             Assert.Empty(d.Controller.Commands)
-            Ini.SetValue("FUN232RT", "RTYPE" & Channel(n), "2")
+            Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), "2")
             d.Click("Button1")
             Assert.Equal(1, boxes.Closed)
             d.Controller.WaitFor("P45", "ZS", "X4", "VA0", "C2")

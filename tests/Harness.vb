@@ -152,6 +152,11 @@ Public Module Ini
         SetValue("RS232SET", "RS232PRT_3", Controller.PortOf(3))
     End Sub
 
+    ''' <summary>What the INI keys of channel n end in: nothing for CH1, _2 and _3.</summary>
+    Public Function Suffix(n As Integer) As String
+        Return If(n = 1, "", "_" & n)
+    End Function
+
     Public Function Value(section As String, key As String) As String
         Return New Class1(FileName).GetIniString(section, key, Nothing)
     End Function

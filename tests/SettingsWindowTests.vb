@@ -4,10 +4,6 @@
 ''' </summary>
 Public Class SettingsWindowTests
     Inherits UiTest
-    Private Shared Function Suffix(n As Integer) As String
-        Return If(n = 1, "", "_" & n)
-    End Function
-
     Private Shared Function OpenerOf(n As Integer) As Form
         If n = 1 Then Return New Form1
         If n = 2 Then Return New Form8

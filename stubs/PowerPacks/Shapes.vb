@@ -37,9 +37,10 @@ Namespace Microsoft.VisualBasic.PowerPacks
             e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
             DrawShapes(e.Graphics)
             If Parent Is Nothing Then Return
+            Dim mine = Parent.Controls.GetChildIndex(Me)
             For Each c As Control In Parent.Controls
                 Dim other = TryCast(c, ShapeContainer)
-                If other IsNot Nothing AndAlso other IsNot Me AndAlso Parent.Controls.GetChildIndex(other) > Parent.Controls.GetChildIndex(Me) Then
+                If other IsNot Nothing AndAlso Parent.Controls.GetChildIndex(other) > mine Then
                     e.Graphics.TranslateTransform(other.Left - Left, other.Top - Top)
                     other.DrawShapes(e.Graphics)
                     e.Graphics.ResetTransform()
