@@ -88,9 +88,10 @@ Public Class Form1
         Dim intSTOP_Set As Integer
         If intSTOP = 1 Then intSTOP_Set = 0
         If intSTOP = 2 Then intSTOP_Set = 2
-        If strCOMno.Length = 5 Then strCOMno = "\\.\" & strCOMno
+        If strCOMno.Length >= 5 Then strCOMno = "\\.\" & strCOMno
         If obj.Connect(strCOMno, intBAURATE, intDATA, intPARITY_Set, intSTOP_Set) = False Then
             MsgBox("CH1 RS-232C Not Connected")
+            Exit Sub
         End If
 
         Nop()

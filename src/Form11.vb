@@ -36,7 +36,7 @@ Public Class Form11
         If intSTOP_2 = 1 Then iStopbit = 0
         If intSTOP_2 = 2 Then iStopbit = 2
         '■RS-232C（２Ｆ/Ａ-２３２ＮＴＲ２）ポートオープン
-        If strCOMno_2.Length = 5 Then
+        If strCOMno_2.Length >= 5 Then
             strCOMno_2 = "\\.\" & strCOMno_2
         End If
         If obj.Connect(strCOMno_2, intBAURATE_2, intDATA_2, iParity, iStopbit) = False Then

@@ -156,6 +156,8 @@ Partial Public Class Form14
         MRY = (MouseY - Me.Y - 150)
 
         Mr = Math.Sqrt(MRX ^ 2 + MRY ^ 2)   '半径Rを求める
+        ' At the very centre there is no bearing; the last one stays.
+        If Mr = 0 Then Exit Sub
 
         ' In the lower half, acos(x/r) is 0 at the right and 180 at the left, so adding 90 gives
         ' 90..270.
@@ -249,6 +251,7 @@ Partial Public Class Form14
                     .Clear()
                     .Focus()
                 End With
+                Exit Sub
             End If
 
         Else
@@ -259,11 +262,12 @@ Partial Public Class Form14
                     .Clear()
                     .Focus()
                 End With
+                Exit Sub
             End If
         End If
 
         ' Every change, including each keystroke, rewrites the preset in the INI file; rejected
-        ' non-numeric text writes 0.
+        ' text writes 0.
         Dim FRINI As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
 
         intPRESET_AZ_3 = hikaku
@@ -305,16 +309,16 @@ Partial Public Class Form14
         If intSTOP_3 = 1 Then int3STOP = 0
         If intSTOP_3 = 2 Then int3STOP = 2
 
-        ' Five characters means COM10 or higher, which Windows opens only through the \\.\ device
-        ' path.
-        If strCOMno_3.Length = 5 Then
+        ' Five characters or more means COM10 or higher, which Windows opens only through the \\.\
+        ' device path.
+        If strCOMno_3.Length >= 5 Then
             strCOMno_3 = "\\.\" + strCOMno_3
         End If
 
         If obj.Connect(strCOMno_3, intBAURATE_3, intDATA_3, int3NOPARITY, int3STOP) = False Then
 
             MsgBox("CH3 RS-232C Not Connected")
-
+            Exit Sub
         End If
 
         ' Each type sets the range command (bo3645_3 chooses P36 or P45), the centre command
@@ -638,7 +642,7 @@ Partial Public Class Form14
             ' offset.
             If PRE_AZ > PB_AZ_deg_3 Then
                 intPRESET_AZ_3 = intPRESET_AZ_3 + intADJazr_3
-                If PRE_AZ > 360 Then
+                If intPRESET_AZ_3 > 360 Then
                     intPRESET_AZ_3 = 360
                 End If
             End If
@@ -734,7 +738,7 @@ Partial Public Class Form14
 
             If PRE_AZ > PB_AZ_deg_3 Then
                 intPRESET_AZ_3 = intPRESET_AZ_3 + intADJazr_3
-                If PRE_AZ > 360 Then
+                If intPRESET_AZ_3 > 360 Then
                     intPRESET_AZ_3 = 360
                 End If
             End If

@@ -60,7 +60,7 @@ Partial Public Class Form14
             ' one adds intADJazl_3, and an equal one gets neither.
             If SUB_BUF > PB_AZ_deg_3 Then
                 intPRESET_AZ_3 += intADJazr_3
-                If SUB_BUF > 360 Then intPRESET_AZ_3 = 360
+                If intPRESET_AZ_3 > 360 Then intPRESET_AZ_3 = 360
             End If
             If SUB_BUF < PB_AZ_deg_3 Then
                 intPRESET_AZ_3 += intADJazl_3
@@ -111,7 +111,7 @@ Partial Public Class Form14
             If SUB_BUF < 180 Then SUB_BUF += 180
             If SUB_BUF > PB_AZ_deg_3 Then
                 intPRESET_AZ_3 += intADJazr_3
-                If SUB_BUF > 360 Then intPRESET_AZ_3 = 360
+                If intPRESET_AZ_3 > 360 Then intPRESET_AZ_3 = 360
             End If
             If SUB_BUF < PB_AZ_deg_3 Then
                 intPRESET_AZ_3 += intADJazl_3

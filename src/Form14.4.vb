@@ -1050,15 +1050,14 @@ Partial Public Class Form14
         ' intSTOP_3, including 0 from a missing entry, leaves int3STOP unchanged.
         If intSTOP_3 = 1 Then int3STOP = 0 '1=0 2=2
         If intSTOP_3 = 2 Then int3STOP = 2
-        ' Only a name of exactly five characters, such as COM10, gets the "\\.\" prefix, giving
-        ' "\\.\COM10". Windows needs that form for ports above COM9. COM1 to COM9 have four
-        ' characters and are opened as written. A six-character name such as COM100 is not
-        ' prefixed.
-        If strCOMno_3.Length = 5 Then strCOMno_3 = "\\.\" + strCOMno_3
-        ' When Connect returns False, only the message box is shown and Load carries on. The
-        ' commands below are still passed to obj.Send, and the timers and controls are still
-        ' enabled.
-        If Not obj.Connect(strCOMno_3, intBAURATE_3, intDATA_3, int3NOPARITY, int3STOP) Then
+        ' A name of five characters or more, such as COM10 or COM100, gets the "\\.\" prefix,
+        ' giving "\\.\COM10". Windows needs that form for ports above COM9. COM1 to COM9 have
+        ' four characters and are opened as written.
+        If strCOMno_3.Length >= 5 Then strCOMno_3 = "\\.\" + strCOMno_3
+        ' When Connect returns False, the message box is shown and Load carries on; at its end
+        ' the window is stopped as by 停止, so that the port can be set and 開始 tried again.
+        Dim connected As Boolean = obj.Connect(strCOMno_3, intBAURATE_3, intDATA_3, int3NOPARITY, int3STOP)
+        If Not connected Then
             MsgBox("CH3 シリアルポートの設定をしてください")
         End If
 
@@ -1162,7 +1161,7 @@ Partial Public Class Form14
 
         Timer1.Enabled = True
         Timer2.Enabled = True
-        ' These enables and the timer starts run whether or not Connect succeeded.
+        ' These enables and the timer starts are undone at the end if Connect failed.
         Button1.Enabled = False
         Button13.Enabled = True
         設定ToolStripMenuItem.Enabled = False
@@ -1180,5 +1179,6 @@ Partial Public Class Form14
         ' position.
         LineShape3.Visible = False
         LineShape4.Visible = False
+        If Not connected Then Button13_Click(sender, e)
     End Sub
 End Class

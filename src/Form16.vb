@@ -77,7 +77,7 @@ Public Class Form16
 
         cIni.SetIniString("FUN232RT", "RTYPE_3", sType)
 
-        strRtype = cIni.GetIniString("FUN232RT", "RTYPE_3", Nothing)
+        strRtype_3 = cIni.GetIniString("FUN232RT", "RTYPE_3", Nothing)
 
         frmForm14 = Me.Opener
 

@@ -66,9 +66,9 @@ Public Class Form17
         End If
 
 
-        ' A five-character port name such as COM10 gets the "\\.\" prefix, while COM1 to COM9 pass
-        ' unchanged.
-        If strCOMno_3.Length = 5 Then
+        ' A port name of five characters or more such as COM10 gets the "\\.\" prefix, while COM1
+        ' to COM9 pass unchanged.
+        If strCOMno_3.Length >= 5 Then
             strCOMno_3 = "\\.\" & strCOMno_3
         End If
         If obj.Connect(strCOMno_3, intBAURATE_3, CByte(intDATA_3), strPARITY_3Hensa, intSTOP_3Hensa) = False Then

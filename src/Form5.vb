@@ -23,9 +23,9 @@ Public Class Form5
         Dim intSTOP_Set As Integer
         If intSTOP = 1 Then intSTOP_Set = 0
         If intSTOP = 2 Then intSTOP_Set = 2
-        ' A five-character name such as COM10 gets the \\.\ prefix Windows needs for port numbers
-        ' above 9.
-        If strCOMno.Length = 5 Then strCOMno = "\\.\" & strCOMno
+        ' A name of five characters or more such as COM10 gets the \\.\ prefix Windows needs for
+        ' port numbers above 9.
+        If strCOMno.Length >= 5 Then strCOMno = "\\.\" & strCOMno
         If obj.Connect(strCOMno, intBAURATE, CByte(intDATA), strPARITY_Set, intSTOP_Set) = False Then
             MsgBox("CH1 RS-232C Connect ERR")
         End If

@@ -92,7 +92,7 @@ Partial Public Class Form8
             If glin > PB_AZ_deg_2 Then    '時計回り
 
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2  '研磨角度調整
-                If glin > 360 Then
+                If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If
@@ -186,7 +186,7 @@ Partial Public Class Form8
 
             If glin > PB_AZ_deg_2 Then             '時計回り
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2  '研磨角度調整
-                If glin > 360 Then
+                If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If

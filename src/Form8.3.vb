@@ -1207,15 +1207,16 @@ Partial Public Class Form8
         If intSTOP_2 = 1 Then int3STOP = 0
         If intSTOP_2 = 2 Then int3STOP = 2
 
-        ' Only a five-character name such as COM10 gets the \\.\ prefix. Win32 needs that device
-        ' prefix to open ports numbered 10 and above. Four-character names such as COM1 go to
-        ' Connect unchanged. If RS232PRT_2 yields Nothing, the .Length call throws here.
-        If strCOMno_2.Length = 5 Then
+        ' Only a name of five characters or more such as COM10 gets the \\.\ prefix. Win32 needs
+        ' that device prefix to open ports numbered 10 and above. Four-character names such as COM1
+        ' go to Connect unchanged. If RS232PRT_2 yields Nothing, the .Length call throws here.
+        If strCOMno_2.Length >= 5 Then
             strCOMno_2 = "\\.\" & strCOMno_2
         End If
-        ' A failed Connect only shows the message. Load carries on anyway: it still sends the
-        ' commands below and enables the controls.
-        If obj.Connect(strCOMno_2, intBAURATE_2, intDATA_2, int3NOPARITY, int3STOP) = False Then
+        ' A failed Connect shows the message. Load carries on, and at its end the window is
+        ' stopped as by 停止, so that the port can be set and 開始 tried again.
+        Dim connected As Boolean = obj.Connect(strCOMno_2, intBAURATE_2, intDATA_2, int3NOPARITY, int3STOP)
+        If connected = False Then
             MsgBox("CH2 シリアルポートの設定をしてください")
         End If
         ' Each rotator type from 0 to 4 sets the three mode flags, the mode text and the six dial
@@ -1283,8 +1284,8 @@ Partial Public Class Form8
         ' The timers are started only after the port, mode, speed and VA commands have been sent.
         Timer1.Enabled = True
         Timer2.Enabled = True
-        ' Button1, Button13, the settings menu item and both group boxes are switched the same way
-        ' whether or not the port opened.
+        ' Button1, Button13, the settings menu item and both group boxes are switched as for an
+        ' open port; a failed Connect switches them back at the end.
         Button1.Enabled = False
         Button13.Enabled = True
         設定ToolStripMenuItem.Enabled = False
@@ -1303,6 +1304,7 @@ Partial Public Class Form8
         ' hidden again when Load returns. Only their placement is kept.
         LineShape3.Visible = False
         LineShape4.Visible = False
+        If connected = False Then Button13_Click(sender, e)
     End Sub
 
 

@@ -111,6 +111,8 @@ Partial Public Class Form8
         MRX = mouseX - X - 150
         MRY = mouseY - Y - 150
         Mr = Math.Sqrt(MRX ^ 2 + MRY ^ 2)
+        ' At the very centre there is no bearing; the last one stays.
+        If Mr = 0 Then Exit Sub
         ' Turn the pointer offset into a bearing clockwise from the top of the dial. Screen Y
         ' grows downward. Examples: straight right gives acos(1)+90 = 90, straight down gives 180,
         ' and upper left at 45 degrees gives -45+360 = 315.
@@ -176,6 +178,7 @@ Partial Public Class Form8
                     .Clear()
                     .Focus()
                 End With
+                Exit Sub
             End If
         Else
             If int > 450 Then
@@ -184,6 +187,7 @@ Partial Public Class Form8
                     .Clear()
                     .Focus()
                 End With
+                Exit Sub
             End If
         End If
         Dim c As New Class1(Application.StartupPath & "\SolteVel.INI")
@@ -214,11 +218,12 @@ Partial Public Class Form8
         If strPARITY_2 = "none" Then int3NOPARITY = 0
         If intSTOP_2 = 1 Then int3STOP = 0
         If intSTOP_2 = 2 Then int3STOP = 2
-        ' A five-character name such as COM10 gets the \\.\ prefix. Names COM1 to COM9 pass
-        ' unchanged.
-        If strCOMno_2.Length = 5 Then strCOMno_2 = "\\.\" & strCOMno_2
+        ' A name of five characters or more such as COM10 gets the \\.\ prefix. Names COM1 to COM9
+        ' pass unchanged.
+        If strCOMno_2.Length >= 5 Then strCOMno_2 = "\\.\" & strCOMno_2
         If obj.Connect(strCOMno_2, intBAURATE_2, intDATA_2, int3NOPARITY, int3STOP) = False Then
             MsgBox("CH2 RS-232C Not Connected")
+            Exit Sub
         End If
         ' Each type sets the range flag (P36 or P45), the north or south centre flag (ZN or ZS)
         ' and the scale labels. An unknown type keeps the earlier flags.
@@ -482,7 +487,7 @@ Partial Public Class Form8
             ' correction. An equal value gets no correction.
             If RTHA2 > PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2
-                If RTHA2 > 360 Then
+                If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If
@@ -551,7 +556,7 @@ Partial Public Class Form8
             If RTHA2 < 180 Then RTHA2 = RTHA2 + 180
             If RTHA2 > PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2
-                If RTHA2 > 360 Then
+                If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If

@@ -124,6 +124,7 @@ Public Class DialWindowTests
             entry.Text = "361"
             Assert.Equal(2, boxes.Closed)
             Assert.Equal("", entry.Text)
+            Assert.Equal("0", Ini.Value("PRESET", "AZ" & Suffix(n)))
             d.Click("Button16")
             Assert.Equal("45", entry.Text)
             Assert.Equal("45", Ini.Value("PRESET", "AZ" & Suffix(n)))
@@ -158,6 +159,8 @@ Public Class DialWindowTests
     <Theory>
     <InlineData(2, "0", 45, 1, "M000")>
     <InlineData(3, "0", 45, 1, "M000")>
+    <InlineData(2, "0", 45, 359, "M360")>
+    <InlineData(3, "0", 45, 359, "M360")>
     <InlineData(2, "4", 45, 90, "M273")>
     <InlineData(3, "4", 45, 90, "M273")>
     <InlineData(2, "2", 45, 449, "M450")>
@@ -178,25 +181,52 @@ Public Class DialWindowTests
         End Using
     End Sub
 
-    <Theory, InlineData(2), InlineData(3)>
-    Public Sub PresetByTheDial(n As Integer)
+    ' The pointer resting on the very centre of the dial leaves the bearing as it was; type 0
+    ' clamps the corrected target at 360.
+    <Theory>
+    <InlineData(2, "1", 45, 100, 0, "90", "M092")>
+    <InlineData(3, "1", 45, 100, 0, "90", "M092")>
+    <InlineData(2, "0", 350, -2, -100, "359", "M360")>
+    <InlineData(3, "0", 350, -2, -100, "359", "M360")>
+    Public Sub PresetByTheDial(n As Integer, type As String, azimuth As Integer, dx As Integer, dy As Integer, bearing As String, sent As String)
         Ini.Reset()
+        Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), type)
         Ini.SetValue("ROADJUST", "AZR" & Suffix(n), "2")
-        Using d As New Dial(n, 45)
-            WaitFor(Function() d.Text("Label3") = "45°")
+        Using d As New Dial(n, azimuth)
+            WaitFor(Function() d.Text("Label3") = azimuth & "°")
             Dim centre = d.Window.PointToScreen(New Point(160, 185))
-            Cursor.Position = New Point(centre.X + 100, centre.Y)
-            WaitFor(Function() d.Text("Label22") = "90")
+            Cursor.Position = centre
+            Pump(0.3)
+            Cursor.Position = New Point(centre.X + dx, centre.Y + dy)
+            WaitFor(Function() d.Text("Label22") = bearing)
             Assert.True(d.Shape(Of LineShape)("LineShape3").Visible)
             ' The click as the shape container hands it to OvalShape3.
             Dim container = d.Shape(Of ShapeContainer)("ShapeContainer1")
-            container.GetType().GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(container, {New MouseEventArgs(MouseButtons.Left, 1, 260, 185, 0)})
-            d.Controller.WaitFor("S", "M092")
+            container.GetType().GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(container, {New MouseEventArgs(MouseButtons.Left, 1, 160 + dx, 185 + dy, 0)})
+            d.Controller.WaitFor("S", sent)
             Assert.True(d.Shape(Of LineShape)("LineShape4").Visible)
-            WaitFor(Function() d.Text("Label3") = "92°")
+            WaitFor(Function() d.Text("Label3") = Val(sent.Substring(1)) & "°")
             Cursor.Position = New Point(centre.X + 200, centre.Y)
             WaitFor(Function() d.Text("Label22") = "")
             Assert.False(d.Shape(Of LineShape)("LineShape4").Visible)
+        End Using
+    End Sub
+
+    <Theory, InlineData(2), InlineData(3)>
+    Public Sub WithoutTheControllerTheWindowOpensStoppedAndStartsOnceThePortIsSet(n As Integer)
+        Ini.Reset()
+        Ini.SetValue("RS232SET", "RS232PRT" & Suffix(n), "/tmp/SolteVel-test-none")
+        Using boxes As New MessageBoxes, d As New Dial(n, 45)
+            Assert.Equal(1, boxes.Closed)
+            Assert.False(d.Shape(Of Timer)("Timer1").Enabled)
+            Assert.True(d.Shape(Of ToolStripMenuItem)("設定ToolStripMenuItem").Enabled)
+            d.Click("Button1")
+            Assert.Equal(2, boxes.Closed)
+            Assert.True(Find(Of Button)(d.Window, "Button1").Enabled)
+            Ini.SetValue("RS232SET", "RS232PRT" & Suffix(n), Controller.PortOf(n))
+            d.Click("Button1")
+            d.Controller.WaitFor("P36", "ZS", "X4", "VA0", "C2")
+            WaitFor(Function() d.Text("Label3") = "45°")
         End Using
     End Sub
 

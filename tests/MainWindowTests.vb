@@ -29,7 +29,9 @@ Public Class MainWindowTests
             f.Show()
             f.Button1.PerformClick()
             Assert.Equal(1, boxes.Closed)
-            f.Timer1.Enabled = False
+            Assert.False(f.Timer1.Enabled)
+            Assert.True(f.Button1.Enabled)
+            Assert.True(f.設定ToolStripMenuItem.Enabled)
             For i = 1 To 10
                 Invoke(f, "Timer1_Tick")
             Next

@@ -37,6 +37,7 @@ Public Class SettingsWindowTests
             Find(Of RadioButton)(w, "RadioButton3").Checked = True
             Click(w, "Button1")
             Assert.Equal("2", Ini.Value("FUN232RT", "RTYPE" & Suffix(n)))
+            Assert.Equal("2", {strRtype, strRtype_2, strRtype_3}(n - 1))
             AssertMenuGivenBack(opener)
         End Using
     End Sub
