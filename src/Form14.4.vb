@@ -1036,9 +1036,6 @@ Partial Public Class Form14
         ' The title is set before the "\\.\" prefix is added below, so it shows the port name
         ' exactly as stored in SolteVel.INI.
         Me.Text = "CH3 SolteVel    " + strCOMno_3
-        ' TextBox1 shows the preset azimuth from [PRESET] AZ_3. Unlike the reads around it, this
-        ' one is not passed through Val.
-        TextBox1.Text = intPRESET_AZ_3
 
         ' Parity codes are even=2, odd=1 and none=0, the Win32 DCB numbering. The match is
         ' case-sensitive, so "Even" or "NONE" sets nothing and int3NOPARITY keeps its earlier
@@ -1135,6 +1132,10 @@ Partial Public Class Form14
             Label35.Text = "270"
         End If
 
+        ' TextBox1 shows the preset azimuth from [PRESET] AZ_3. Unlike the reads around it, this
+        ' one is not passed through Val. It is set after the type, so that TextBox1_TextChanged
+        ' checks it against this type's range.
+        TextBox1.Text = intPRESET_AZ_3
         Nop()
         ' Each pair of tests is complementary, so exactly one of P36 and P45 is sent, then exactly
         ' one of ZN and ZS. The order is always range, then centre, then speed, then the detection

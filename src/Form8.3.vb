@@ -1194,7 +1194,6 @@ Partial Public Class Form8
         ' The title is set before the \\.\ prefix is added below, so it shows the plain port name,
         ' for example "CH2 SolteVel    COM10".
         Me.Text = "CH2 SolteVel    " + strCOMno_2
-        TextBox1.Text = intPRESET_AZ_2
 
         ' The parity text must match even, odd or none exactly, case included. These map to 2, 1
         ' and 0, the Win32 DCB parity codes. Any other text, including an empty value, leaves
@@ -1229,6 +1228,8 @@ Partial Public Class Form8
         If strRtype_2 = "2" Then bo3645_2 = False : bons_2 = False : rdxa_2 = False : strMetxt_2 = "450度表示モード" : Label30.Text = "0" : Label31.Text = "90" : Label32.Text = "180" : Label33.Text = "270" : Label34.Text = "360" : Label35.Text = "450"
         If strRtype_2 = "3" Then bo3645_2 = False : bons_2 = False : rdxa_2 = True : strMetxt_2 = "450度 南中心表示モード" : Label30.Text = "0" : Label31.Text = "90" : Label32.Text = "180" : Label33.Text = "270" : Label34.Text = "360" : Label35.Text = "450"
         If strRtype_2 = "4" Then bo3645_2 = False : bons_2 = True : rdxa_2 = True : strMetxt_2 = "450度 北中心表示モード" : Label30.Text = "180" : Label31.Text = "270" : Label32.Text = "0" : Label33.Text = "90" : Label34.Text = "180" : Label35.Text = "270"
+        ' Set after the type, so that TextBox1_TextChanged checks the preset against its range.
+        TextBox1.Text = intPRESET_AZ_2
         Nop()
         ' For a Boolean flag, exactly one of P36 and P45 is sent. Types 0 and 1 send P36; types 2
         ' to 4 send P45.

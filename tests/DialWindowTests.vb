@@ -139,12 +139,18 @@ Public Class DialWindowTests
         End Using
     End Sub
 
+    ' The stored preset is checked against the range of the window's own type, not that of a
+    ' 360-degree window opened before it.
     <Theory, InlineData(2), InlineData(3)>
     Public Sub TheFourFiftyTypesTakeEntriesUpToFourFifty(n As Integer)
         Ini.Reset()
         Ini.SetValue("FUN232RT", "RTYPE" & Suffix(n), "2")
-        Using d As New Dial(n, 45), boxes As New MessageBoxes
+        Ini.SetValue("PRESET", "AZ" & Suffix(n), "400")
+        bo3645_2 = True : bo3645_3 = True
+        Using boxes As New MessageBoxes, d As New Dial(n, 45)
             Dim entry = Find(Of TextBox)(d.Window, "TextBox1")
+            Assert.Equal("400", entry.Text)
+            Assert.Equal("400", Ini.Value("PRESET", "AZ" & Suffix(n)))
             entry.Text = "450"
             Assert.Equal(0, boxes.Closed)
             entry.Text = "451"
@@ -171,8 +177,6 @@ Public Class DialWindowTests
         Ini.SetValue("PRESET", "AZ" & Suffix(n), preset)
         Ini.SetValue("ROADJUST", "AZR" & Suffix(n), "3")
         Ini.SetValue("ROADJUST", "AZL" & Suffix(n), "-2")
-        ' Load checks the preset against the range flag before it sets it, as a new start has it.
-        bo3645_2 = False : bo3645_3 = False
         Using d As New Dial(n, azimuth)
             d.Controller.WaitFor("C2", "C2")
             Pump(0.3)
