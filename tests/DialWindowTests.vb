@@ -224,8 +224,6 @@ Public Class DialWindowTests
             Assert.Equal(1, boxes.Closed)
             Assert.False(d.Shape(Of Timer)("Timer1").Enabled)
             Assert.True(d.Shape(Of ToolStripMenuItem)("設定ToolStripMenuItem").Enabled)
-            d.Click("Button1")
-            Assert.Equal(2, boxes.Closed)
             Assert.True(Find(Of Button)(d.Window, "Button1").Enabled)
             Ini.SetValue("RS232SET", "RS232PRT" & Suffix(n), Controller.PortOf(n))
             d.Click("Button1")

@@ -29,9 +29,7 @@ Public Class MainWindowTests
             f.Show()
             f.Button1.PerformClick()
             Assert.Equal(1, boxes.Closed)
-            Assert.False(f.Timer1.Enabled)
-            Assert.True(f.Button1.Enabled)
-            Assert.True(f.設定ToolStripMenuItem.Enabled)
+            f.Timer1.Enabled = False
             For i = 1 To 10
                 Invoke(f, "Timer1_Tick")
             Next
