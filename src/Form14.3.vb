@@ -5,37 +5,37 @@ Partial Public Class Form14
     ''' Each settings item opens its window without blocking and greys out the settings menu.
     ''' </summary>
     Private Sub シリアルポートToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles シリアルポートToolStripMenuItem.Click
-        Dim Form As New Form15
-        Form.Opener = Me
-        Form.Show()
+        Dim frm As New Form15
+        frm.Opener = Me
+        frm.Show()
         設定ToolStripMenuItem.Enabled = False
     End Sub
 
     Private Sub ローテーターの種類ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ローテーターの種類ToolStripMenuItem.Click
-        Dim Form As New Form16
-        Form.Opener = Me
-        Form.Show()
+        Dim frm As New Form16
+        frm.Opener = Me
+        frm.Show()
         設定ToolStripMenuItem.Enabled = False
     End Sub
 
     Private Sub オフセット調整ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles オフセット調整ToolStripMenuItem.Click
-        Dim Form As New Form17
-        Form.Opener = Me
-        Form.Show()
+        Dim frm As New Form17
+        frm.Opener = Me
+        frm.Show()
         設定ToolStripMenuItem.Enabled = False
     End Sub
 
     Private Sub フルスケール調整ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles フルスケール調整ToolStripMenuItem.Click
-        Dim Form As New Form18
-        Form.Opener = Me
-        Form.Show()
+        Dim frm As New Form18
+        frm.Opener = Me
+        frm.Show()
         設定ToolStripMenuItem.Enabled = False
     End Sub
 
     Private Sub 停止角度の補正ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 停止角度の補正ToolStripMenuItem.Click
-        Dim Form As New Form19
-        Form.Opener = Me
-        Form.Show()
+        Dim frm As New Form19
+        frm.Opener = Me
+        frm.Show()
         設定ToolStripMenuItem.Enabled = False
     End Sub
 

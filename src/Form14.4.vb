@@ -1016,22 +1016,22 @@ Partial Public Class Form14
         LineShape4.EndPoint = New Point(X2, Y2)
 
         '3号機
-        Dim objini66 As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
+        Dim iniFile As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
         ' All keys for this window carry the _3 suffix. The file is SolteVel.INI in the
         ' application start-up folder, and each read passes Nothing as the default.
-        strCOMno_3 = objini66.GetIniString("RS232SET", "RS232PRT_3", Nothing)
+        strCOMno_3 = iniFile.GetIniString("RS232SET", "RS232PRT_3", Nothing)
         ' Val turns a missing or non-numeric entry into 0 instead of raising an error. It also
         ' reads only the leading number, so "9600x" gives 9600.
-        intBAURATE_3 = Val(objini66.GetIniString("RS232SET", "RS232BAU_3", Nothing))
-        intDATA_3 = Val(objini66.GetIniString("RS232SET", "RS232DAT_3", Nothing))
-        strPARITY_3 = objini66.GetIniString("RS232SET", "RS232PARITY_3", Nothing)
-        intSTOP_3 = Val(objini66.GetIniString("RS232SET", "RS232STP_3", Nothing))
-        strRtype_3 = objini66.GetIniString("FUN232RT", "RTYPE_3", Nothing)
-        strRspeed_3 = objini66.GetIniString("FUN232RT", "RSPEED_3", Nothing)
-        intPRESET_AZ_3 = objini66.GetIniString("PRESET", "AZ_3", Nothing)
-        intVDET_AZ_3 = Val(objini66.GetIniString("VDET", "AZ_3", Nothing))
-        intADJazr_3 = Val(objini66.GetIniString("ROADJUST", "AZR_3", Nothing))
-        intADJazl_3 = Val(objini66.GetIniString("ROADJUST", "AZL_3", Nothing))
+        intBAURATE_3 = Val(iniFile.GetIniString("RS232SET", "RS232BAU_3", Nothing))
+        intDATA_3 = Val(iniFile.GetIniString("RS232SET", "RS232DAT_3", Nothing))
+        strPARITY_3 = iniFile.GetIniString("RS232SET", "RS232PARITY_3", Nothing)
+        intSTOP_3 = Val(iniFile.GetIniString("RS232SET", "RS232STP_3", Nothing))
+        strRtype_3 = iniFile.GetIniString("FUN232RT", "RTYPE_3", Nothing)
+        strRspeed_3 = iniFile.GetIniString("FUN232RT", "RSPEED_3", Nothing)
+        intPRESET_AZ_3 = iniFile.GetIniString("PRESET", "AZ_3", Nothing)
+        intVDET_AZ_3 = Val(iniFile.GetIniString("VDET", "AZ_3", Nothing))
+        intADJazr_3 = Val(iniFile.GetIniString("ROADJUST", "AZR_3", Nothing))
+        intADJazl_3 = Val(iniFile.GetIniString("ROADJUST", "AZL_3", Nothing))
 
         ' The title is set before the "\\.\" prefix is added below, so it shows the port name
         ' exactly as stored in SolteVel.INI.

@@ -145,7 +145,7 @@ Partial Class Form16
         Me.Label4.TabIndex = 13
         Me.Label4.Text = "G-800DXA  G-1000DXA  G-2300DXA  G-2800DXA"
         '
-        'Form15
+        'Form16
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -166,7 +166,7 @@ Partial Class Form16
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "Form15"
+        Me.Name = "Form16"
         Me.Text = "CH3 ローテーターの種類"
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -109,7 +109,7 @@ Public Class Form16
     ''' Runs on every close, including the title-bar button, so the main window's controls come back
     ''' even without OK or Cancel.
     ''' </summary>
-    Private Sub Form3_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
+    Private Sub Form16_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
 
         frmForm14 = Me.Opener
         frmForm14.設定ToolStripMenuItem.Enabled = True

@@ -23,46 +23,46 @@ Public Class Form17
         'VDET Adjust
         intVDET_AZ_3 = Val(objClass.GetIniString("VDET", "AZ_3", Nothing))
 
-        Dim strPARITY_3Hensa As Integer
-        Dim intSTOP_3Hensa As Integer
+        Dim iParity As Integer
+        Dim iStopbit As Integer
 
         ' Parity maps even to 2, odd to 1 and none to 0. Any other value leaves 0.
         If strPARITY_3 = "even" Then
-            strPARITY_3Hensa = 2
+            iParity = 2
         End If
 
         If strPARITY_3 = "odd" Then
-            strPARITY_3Hensa = 1
+            iParity = 1
         End If
 
         If strPARITY_3 = "none" Then
-            strPARITY_3Hensa = 0
+            iParity = 0
         End If
 
         If intSTOP_3 = 1 Then
-            intSTOP_3Hensa = 0
+            iStopbit = 0
         End If
         If intSTOP_3 = 2 Then
-            intSTOP_3Hensa = 2
+            iStopbit = 2
         End If
 
         If strPARITY_3 = "even" Then
-            strPARITY_3Hensa = 2
+            iParity = 2
         End If
 
         If strPARITY_3 = "odd" Then
-            strPARITY_3Hensa = 1
+            iParity = 1
         End If
 
         If strPARITY_3 = "none" Then
-            strPARITY_3Hensa = 0
+            iParity = 0
         End If
 
         If intSTOP_3 = 1 Then
-            intSTOP_3Hensa = 0
+            iStopbit = 0
         End If
         If intSTOP_3 = 2 Then
-            intSTOP_3Hensa = 2
+            iStopbit = 2
         End If
 
 
@@ -71,7 +71,7 @@ Public Class Form17
         If strCOMno_3.Length >= 5 Then
             strCOMno_3 = "\\.\" & strCOMno_3
         End If
-        If obj.Connect(strCOMno_3, intBAURATE_3, CByte(intDATA_3), strPARITY_3Hensa, intSTOP_3Hensa) = False Then
+        If obj.Connect(strCOMno_3, intBAURATE_3, CByte(intDATA_3), iParity, iStopbit) = False Then
             MsgBox("CH3 RS-232C Connect ERR")
         End If
 

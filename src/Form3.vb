@@ -4,10 +4,10 @@ Public Class Form3
 
     Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Dim azga As New Class1(Application.StartupPath & "\SolteVel.INI")
+        Dim cIni As New Class1(Application.StartupPath & "\SolteVel.INI")
 
         ' A missing RTYPE key or a value outside "0" to "4" leaves every radio button unchecked.
-        strRtype = azga.GetIniString("FUN232RT", "RTYPE", Nothing)
+        strRtype = cIni.GetIniString("FUN232RT", "RTYPE", Nothing)
         If strRtype = "0" Then RadioButton1.Checked = True '360度（北中心表示）
         If strRtype = "1" Then RadioButton2.Checked = True '360度（南中心表示）
         If strRtype = "2" Then RadioButton3.Checked = True '450度
@@ -21,31 +21,31 @@ Public Class Form3
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        Dim azga As New Class1(Application.StartupPath & "\SolteVel.INI")
+        Dim cIni As New Class1(Application.StartupPath & "\SolteVel.INI")
 
         ' If no button is checked, an empty RTYPE is written to the file.
-        Dim strstReg As String = ""
+        Dim sType As String = ""
 
         ' These codes must match the ones read in Form3_Load.
         If RadioButton1.Checked = True Then
-            strstReg = "0"
+            sType = "0"
         End If
         If RadioButton2.Checked = True Then
-            strstReg = "1"
+            sType = "1"
         End If
         If RadioButton3.Checked = True Then
-            strstReg = "2"
+            sType = "2"
         End If
         If RadioButton4.Checked = True Then
-            strstReg = "3"
+            sType = "3"
         End If
         If RadioButton5.Checked = True Then
-            strstReg = "4"
+            sType = "4"
         End If
 
-        azga.SetIniString("FUN232RT", "RTYPE", strstReg)
+        cIni.SetIniString("FUN232RT", "RTYPE", sType)
         ' Reading the value back keeps strRtype in step with what the file now holds.
-        strRtype = azga.GetIniString("FUN232RT", "RTYPE", Nothing)
+        strRtype = cIni.GetIniString("FUN232RT", "RTYPE", Nothing)
 
         frmForm1 = Me.Opener
         frmForm1.設定ToolStripMenuItem.Enabled = True '設定をEnabled

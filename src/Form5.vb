@@ -15,18 +15,18 @@ Public Class Form5
         intVDET_AZ = CInt(Val(ini.GetIniString("VDET", "AZ", Nothing)))
         intVDET_EL = CInt(Val(ini.GetIniString("VDET", "EL", Nothing)))
 
-        Dim strPARITY_Set As Integer
+        Dim intPARITY_Set As Integer
         ' Unknown parity text leaves 0 (none); a stop value other than 1 or 2 also maps to 0.
-        If strPARITY = "even" Then strPARITY_Set = 2
-        If strPARITY = "odd" Then strPARITY_Set = 1
-        If strPARITY = "none" Then strPARITY_Set = 0
+        If strPARITY = "even" Then intPARITY_Set = 2
+        If strPARITY = "odd" Then intPARITY_Set = 1
+        If strPARITY = "none" Then intPARITY_Set = 0
         Dim intSTOP_Set As Integer
         If intSTOP = 1 Then intSTOP_Set = 0
         If intSTOP = 2 Then intSTOP_Set = 2
         ' A name of five characters or more such as COM10 gets the \\.\ prefix Windows needs for
         ' port numbers above 9.
         If strCOMno.Length >= 5 Then strCOMno = "\\.\" & strCOMno
-        If obj.Connect(strCOMno, intBAURATE, CByte(intDATA), strPARITY_Set, intSTOP_Set) = False Then
+        If obj.Connect(strCOMno, intBAURATE, CByte(intDATA), intPARITY_Set, intSTOP_Set) = False Then
             MsgBox("CH1 RS-232C Connect ERR")
         End If
 

@@ -47,16 +47,16 @@ Partial Public Class Form8
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         '_______________________________________________________
         'プリセット2ボタンクリック
-        Dim machi As String                                   'iniﾌｧｲﾙ
+        Dim INIfile As String                                 'iniﾌｧｲﾙ
 
-        Dim depoint As Class1
-        machi = Application.StartupPath & "\SolteVel.INI"
-        depoint = New Class1(machi)
+        Dim clsIni As Class1
+        INIfile = Application.StartupPath & "\SolteVel.INI"
+        clsIni = New Class1(INIfile)
 
         ' The INI file is read again on every click, so a preset edited in SolteVel.INI takes
         ' effect without a restart. Option Strict Off lets the returned string be used as a number
         ' below.
-        intPRESET_AZ_2 = depoint.GetIniString("PRESET", "AZ_2", Nothing)            'iniから読
+        intPRESET_AZ_2 = clsIni.GetIniString("PRESET", "AZ_2", Nothing)            'iniから読
         '__________________________________________________________________________________
         '研磨角度
         '__________________________________________________________________________________
@@ -64,9 +64,9 @@ Partial Public Class Form8
         '360°AZ
 
         If strRtype_2 = 0 Then
-            Dim glin As Integer                               'プリセット値
+            Dim SUB_BUF As Integer                            'プリセット値
 
-            glin = intPRESET_AZ_2
+            SUB_BUF = intPRESET_AZ_2
 
             ' Both angles are folded the same way: values under 180 gain 180 and 180-359 stay as
             ' they are. For example, 200 becomes 20 and then 200 again, and 90 becomes 270.
@@ -75,21 +75,21 @@ Partial Public Class Form8
                 PB_AZ_deg_2 = PB_AZ_deg_2 - 180
             End If
 
-            If glin > 179 Then
-                glin = glin - 180
+            If SUB_BUF > 179 Then
+                SUB_BUF = SUB_BUF - 180
             End If
 
             If PB_AZ_deg_2 < 180 Then
                 PB_AZ_deg_2 = PB_AZ_deg_2 + 180
             End If
 
-            If glin < 180 Then
-                glin = glin + 180
+            If SUB_BUF < 180 Then
+                SUB_BUF = SUB_BUF + 180
             End If
 
             ' The direction comes from the folded values. If they are equal, no correction is
             ' applied.
-            If glin > PB_AZ_deg_2 Then    '時計回り
+            If SUB_BUF > PB_AZ_deg_2 Then    '時計回り
 
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2  '研磨角度調整
                 If intPRESET_AZ_2 > 360 Then
@@ -97,7 +97,7 @@ Partial Public Class Form8
                 End If
             End If
 
-            If glin < PB_AZ_deg_2 Then    '反時計回り
+            If SUB_BUF < PB_AZ_deg_2 Then    '反時計回り
                 ' The counter-clockwise correction is added, not subtracted, so it lowers the
                 ' target only when intADJazl_2 is negative. The result is clamped at 0.
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazl_2  '研磨角度調整
@@ -166,31 +166,31 @@ Partial Public Class Form8
         '___________________________________________________________________________
         '180°EL
         If strRtype_2 = 4 Then
-            Dim glin As Integer                                     'プリセット値
+            Dim SUB_BUF As Integer                                  'プリセット値
 
-            glin = intPRESET_AZ_2
+            SUB_BUF = intPRESET_AZ_2
 
             If PB_AZ_deg_2 > 179 Then
                 PB_AZ_deg_2 = PB_AZ_deg_2 - 180                  '研磨角度調整
             End If
-            If glin > 179 Then
-                glin = glin - 180                                 '研磨角度調整
+            If SUB_BUF > 179 Then
+                SUB_BUF = SUB_BUF - 180                           '研磨角度調整
             End If
 
             If PB_AZ_deg_2 < 180 Then
                 PB_AZ_deg_2 = PB_AZ_deg_2 + 180                  '研磨角度調整
             End If
-            If glin < 180 Then
-                glin = glin + 180                                 '研磨角度調整
+            If SUB_BUF < 180 Then
+                SUB_BUF = SUB_BUF + 180                           '研磨角度調整
             End If
 
-            If glin > PB_AZ_deg_2 Then             '時計回り
+            If SUB_BUF > PB_AZ_deg_2 Then             '時計回り
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2  '研磨角度調整
                 If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If
-            If glin < PB_AZ_deg_2 Then             '反時計回り
+            If SUB_BUF < PB_AZ_deg_2 Then             '反時計回り
 
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazl_2  '研磨角度調整
 

@@ -155,11 +155,11 @@ Partial Public Class Form8
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
-        Dim int As Integer
+        Dim hikaku As Integer
 
-        ' Empty or non-numeric text leaves int at 0.
+        ' Empty or non-numeric text leaves hikaku at 0.
         Try
-            int = CInt(TextBox1.Text)
+            hikaku = CInt(TextBox1.Text)
         Catch ex As Exception
             If TextBox1.Text <> "" Then
                 MsgBox("数字以外は入力できません。")
@@ -172,7 +172,7 @@ Partial Public Class Form8
 
         ' Types 0 and 1 set bo3645_2, which allows up to 360. The other types allow up to 450.
         If bo3645_2 = True Then
-            If int > 360 Then
+            If hikaku > 360 Then
                 MsgBox("360以上は入力できません。")
                 With TextBox1
                     .Clear()
@@ -181,7 +181,7 @@ Partial Public Class Form8
                 Exit Sub
             End If
         Else
-            If int > 450 Then
+            If hikaku > 450 Then
                 MsgBox("450以上は入力できません。")
                 With TextBox1
                     .Clear()
@@ -191,7 +191,7 @@ Partial Public Class Form8
             End If
         End If
         Dim c As New Class1(Application.StartupPath & "\SolteVel.INI")
-        intPRESET_AZ_2 = int
+        intPRESET_AZ_2 = hikaku
         c.SetIniString("PRESET", "AZ_2", CStr(intPRESET_AZ_2))
     End Sub
 
@@ -475,23 +475,23 @@ Partial Public Class Form8
         Console.WriteLine(Math.Round(Md, 0, MidpointRounding.AwayFromZero))
         ' Md is a Double, and assigning it to the Integer preset rounds half to even.
         intPRESET_AZ_2 = Md
-        Dim RTHA2 As Integer
+        Dim PRE_AZ As Integer
 
         If strRtype_2 = 0 Then
-            RTHA2 = intPRESET_AZ_2
+            PRE_AZ = intPRESET_AZ_2
             If PB_AZ_deg_2 > 179 Then PB_AZ_deg_2 = PB_AZ_deg_2 - 180
-            If RTHA2 > 179 Then RTHA2 = RTHA2 - 180
+            If PRE_AZ > 179 Then PRE_AZ = PRE_AZ - 180
             If PB_AZ_deg_2 < 180 Then PB_AZ_deg_2 = PB_AZ_deg_2 + 180
-            If RTHA2 < 180 Then RTHA2 = RTHA2 + 180
+            If PRE_AZ < 180 Then PRE_AZ = PRE_AZ + 180
             ' A target above the current value adds the AZR correction, and one below adds the AZL
             ' correction. An equal value gets no correction.
-            If RTHA2 > PB_AZ_deg_2 Then
+            If PRE_AZ > PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2
                 If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If
-            If RTHA2 < PB_AZ_deg_2 Then
+            If PRE_AZ < PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazl_2
                 If intPRESET_AZ_2 < 0 Then
                     intPRESET_AZ_2 = 0
@@ -546,21 +546,21 @@ Partial Public Class Form8
         End If
         If strRtype_2 = 4 Then
 
-            RTHA2 = intPRESET_AZ_2
+            PRE_AZ = intPRESET_AZ_2
             ' Fold the current and target values onto one scale: 0 to 179 gains 180 and 180 to 359
             ' stays. For example 10 becomes 190 and 350 stays 350. This changes the shared
             ' PB_AZ_deg_2, which Timer1_Tick recomputes on the next poll.
             If PB_AZ_deg_2 > 179 Then PB_AZ_deg_2 = PB_AZ_deg_2 - 180
-            If RTHA2 > 179 Then RTHA2 = RTHA2 - 180
+            If PRE_AZ > 179 Then PRE_AZ = PRE_AZ - 180
             If PB_AZ_deg_2 < 180 Then PB_AZ_deg_2 = PB_AZ_deg_2 + 180
-            If RTHA2 < 180 Then RTHA2 = RTHA2 + 180
-            If RTHA2 > PB_AZ_deg_2 Then
+            If PRE_AZ < 180 Then PRE_AZ = PRE_AZ + 180
+            If PRE_AZ > PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2
                 If intPRESET_AZ_2 > 360 Then
                     intPRESET_AZ_2 = 360
                 End If
             End If
-            If RTHA2 < PB_AZ_deg_2 Then
+            If PRE_AZ < PB_AZ_deg_2 Then
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazl_2
                 If intPRESET_AZ_2 < 0 Then
                     intPRESET_AZ_2 = 0
