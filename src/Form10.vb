@@ -1,6 +1,3 @@
-Imports Microsoft.VisualBasic.PowerPacks
-Imports System.IO.Ports
-
 ''' <summary>
 ''' Dialog for the CH2 rotator type. Opener must be set to the Form8 that shows it before Load
 ''' runs.

@@ -1,6 +1,4 @@
 Imports Microsoft.VisualBasic.PowerPacks
-Imports System.IO.Ports
-Imports Microsoft.VisualBasic.PowerPacks.LineShape
 
 
 Partial Public Class Form14
@@ -172,7 +170,6 @@ Partial Public Class Form14
 
             Md = MRX / Mr     'sinθを求める
             Md = Math.Asin(Md) / (Math.PI / 180)	' radian to degree
-            Md = Md
         End If
 
         ' In the upper left, asin(x/r) lies between -90 and 0, so adding 360 gives 270..360.
@@ -522,7 +519,7 @@ Partial Public Class Form14
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         Dim FRINI As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
 
-        FRINI.SetIniString("FUN232RT", "RSPEED_3", CStr("1"))
+        FRINI.SetIniString("FUN232RT", "RSPEED_3", "1")
 
         Button9.BackColor = Color.LightGreen
         Button10.BackColor = Color.LightGray
@@ -535,7 +532,7 @@ Partial Public Class Form14
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
         Dim FRINI As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
 
-        FRINI.SetIniString("FUN232RT", "RSPEED_3", CStr("2"))
+        FRINI.SetIniString("FUN232RT", "RSPEED_3", "2")
 
         Button9.BackColor = Color.LightGray
         Button10.BackColor = Color.LightGreen
@@ -548,7 +545,7 @@ Partial Public Class Form14
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
         Dim FRINI As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
 
-        FRINI.SetIniString("FUN232RT", "RSPEED_3", CStr("3"))
+        FRINI.SetIniString("FUN232RT", "RSPEED_3", "3")
 
         Button9.BackColor = Color.LightGray
         Button10.BackColor = Color.LightGray
@@ -561,7 +558,7 @@ Partial Public Class Form14
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
         Dim FRINI As New Class1(Application.StartupPath & "\" & "SolteVel.INI")
 
-        FRINI.SetIniString("FUN232RT", "RSPEED_3", CStr("4"))
+        FRINI.SetIniString("FUN232RT", "RSPEED_3", "4")
 
         Button9.BackColor = Color.LightGray
         Button10.BackColor = Color.LightGray

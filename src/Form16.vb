@@ -1,6 +1,3 @@
-Imports Microsoft.VisualBasic.PowerPacks
-Imports System.IO.Ports
-
 ''' <summary>
 ''' Dialog for the CH3 rotator type. Opener must be set to the Form14 that shows it before Load
 ''' runs.

@@ -7,13 +7,13 @@ Public Class Form5
     Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ini As New Class1(Application.StartupPath & "\SolteVel.INI")
         strCOMno = ini.GetIniString("RS232SET", "RS232PRT", Nothing)
-        intBAURATE = CInt(Val(ini.GetIniString("RS232SET", "RS232BAU", Nothing)))
-        intDATA = CInt(Val(ini.GetIniString("RS232SET", "RS232DAT", Nothing)))
+        intBAURATE = Val(ini.GetIniString("RS232SET", "RS232BAU", Nothing))
+        intDATA = Val(ini.GetIniString("RS232SET", "RS232DAT", Nothing))
         strPARITY = ini.GetIniString("RS232SET", "RS232PARITY", Nothing)
-        intSTOP = CInt(Val(ini.GetIniString("RS232SET", "RS232STP", Nothing)))
+        intSTOP = Val(ini.GetIniString("RS232SET", "RS232STP", Nothing))
         strRtype = ini.GetIniString("FUN232RT", "RTYPE", Nothing)
-        intVDET_AZ = CInt(Val(ini.GetIniString("VDET", "AZ", Nothing)))
-        intVDET_EL = CInt(Val(ini.GetIniString("VDET", "EL", Nothing)))
+        intVDET_AZ = Val(ini.GetIniString("VDET", "AZ", Nothing))
+        intVDET_EL = Val(ini.GetIniString("VDET", "EL", Nothing))
 
         Dim intPARITY_Set As Integer
         ' Unknown parity text leaves 0 (none); a stop value other than 1 or 2 also maps to 0.
@@ -30,8 +30,8 @@ Public Class Form5
             MsgBox("CH1 RS-232C Connect ERR")
         End If
 
-        obj.Send("VA" & CStr(intVDET_AZ) & vbCr)
-        obj.Send("VE" & CStr(intVDET_EL) & vbCr)
+        obj.Send("VA" & intVDET_AZ & vbCr)
+        obj.Send("VE" & intVDET_EL & vbCr)
         Label2.Text = "<フルスケール調整>" & vbLf & vbLf &
                       "水平および仰角ローターの各表示メーター調整を" &
                       "確認します。RIGHTスイッチを押し、コントローラー" &

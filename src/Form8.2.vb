@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Partial Public Class Form8
     Inherits System.Windows.Forms.Form
     Dim obj As New Rs232c      '通信用オブジェクト
@@ -109,7 +108,7 @@ Partial Public Class Form8
 
         '___________________________________________________
         '180°AZ
-        If strRtype_2 = 1# Then
+        If strRtype_2 = 1 Then
             If intPRESET_AZ_2 > PB_AZ_deg_2 Then    '時計回り
                 intPRESET_AZ_2 = intPRESET_AZ_2 + intADJazr_2  '研磨角度調整
                 If intPRESET_AZ_2 > 360 Then

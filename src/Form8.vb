@@ -124,7 +124,6 @@ Partial Public Class Form8
         If MRX >= 0 And MRY < 0 Then
             Md = MRX / Mr
             Md = Math.Asin(Md) / (Math.PI / 180)
-            Md = Md
         End If
         If MRY < 0 And MRX < 0 Then
             Md = MRX / Mr
