@@ -459,7 +459,7 @@ Partial Public Class Form14
 
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
 
-        'Stop reding
+        'Stop reading
         Timer1.Enabled = False
 
         ' The timer is stopped before these sends so that no tick sends on the closed port.
@@ -494,14 +494,14 @@ Partial Public Class Form14
         obj.Close()
     End Sub
 
-    'RIGHT TURN
+    'LEFT TURN
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
 
         obj.Send("L" & vbCr)
 
     End Sub
 
-    'LEFT TURN
+    'RIGHT TURN
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
         obj.Send("R" & vbCr)

@@ -38,10 +38,10 @@ Partial Public Class Form14
 
     Dim degree As Double '角度
     Dim radian As Double 'ラジアン
-    Dim Mr As Double 'Mrの値
-    Dim Md As Single '40m/mを半径としたMd
-    Dim MRX As Integer 'Round(Mr,1)の値
-    Dim MRY As Integer 'Round(Mr-MRX,1)の値
+    Dim Mr As Double 'ダイヤル中心からマウスまでの距離
+    Dim Md As Single 'マウスの方位（度、上が0で時計回り）
+    Dim MRX As Integer 'ダイヤル中心からマウスまでのX
+    Dim MRY As Integer 'ダイヤル中心からマウスまでのY
 
     Dim canvas As New Microsoft.VisualBasic.PowerPacks.ShapeContainer
 
