@@ -29,12 +29,6 @@ Public Class Form11
         If intSTOP_2 = 1 Then iStopbit = 0
         If intSTOP_2 = 2 Then iStopbit = 2
 
-        If strPARITY_2 = "even" Then iParity = 2
-        If strPARITY_2 = "odd" Then iParity = 1
-        If strPARITY_2 = "none" Then iParity = 0
-
-        If intSTOP_2 = 1 Then iStopbit = 0
-        If intSTOP_2 = 2 Then iStopbit = 2
         '■RS-232C（２Ｆ/Ａ-２３２ＮＴＲ２）ポートオープン
         If strCOMno_2.Length >= 5 Then
             strCOMno_2 = "\\.\" & strCOMno_2

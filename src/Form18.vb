@@ -46,25 +46,6 @@ Public Class Form18
             iStopbit = 2
         End If
 
-        If strPARITY_3 = "even" Then
-            iParity = 2
-        End If
-
-        If strPARITY_3 = "odd" Then
-            iParity = 1
-        End If
-
-        If strPARITY_3 = "none" Then
-            iParity = 0
-        End If
-
-        If intSTOP_3 = 1 Then
-            iStopbit = 0
-        End If
-        If intSTOP_3 = 2 Then
-            iStopbit = 2
-        End If
-
 
         ' A port name of five characters or more such as COM10 gets the "\\.\" prefix, while COM1
         ' to COM9 pass unchanged.
